@@ -186,8 +186,8 @@ Public Class Sollalio
         btnCancel.Content = "İptal"
 
         grpProcess.Header = "İşlem"
-        grpVersion.Header = "Hakkımızda"
-        grpAbout.Header = "Bizi Takip Edin"
+        grpAboutUs.Header = "Hakkımızda"
+        grpFollowUs.Header = "Bizi Takip Edin"
     End Sub
 
     Private Sub btn_EN_Click(ByVal sender As System.Object, ByVal e As System.Windows.RoutedEventArgs) Handles btn_EN.Click
@@ -213,8 +213,8 @@ Public Class Sollalio
         btnCancel.Content = "Cancel"
 
         grpProcess.Header = "Process"
-        grpVersion.Header = "About Us"
-        grpAbout.Header = "Follow us"
+        grpAboutUs.Header = "About Us"
+        grpFollowUs.Header = "Follow us"
 
     End Sub
 
